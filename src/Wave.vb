@@ -62,7 +62,7 @@ Public Class Wave
         C = (1.0 + 1.0 / 2 * ε - 3.0 / 20 * ε * ε)
         g = 9.81
         C = C * Math.Sqrt(g * d)
-        L = 3.8 * d * Math.Sqrt(H * d / 3)
+        L = 3.8 * d * Math.Sqrt(3 * d / H)
         T = L / Math.Sqrt(g * d)
 
 

@@ -6,10 +6,10 @@ Public Class WaveTests
     Public Sub SolitonSetsCLAndTButNotDAndH()
         Dim w As New Wave With {.d = 7, .H = 8}
         w.Soliton(1.0, 2.0)
-        ' ε = 0.5: C = 1.2125·√(9.81·2), L = 3.8·2·√(1·2/3), T = L/√(9.81·2)
+        ' ε = 0.5: C = 1.2125·√(9.81·2), L = 3.8·2·√(3·2/1), T = L/√(9.81·2)
         Assert.Equal(5.3707043881599, w.C, 9)
-        Assert.Equal(6.205374015050718, w.L, 9)
-        Assert.Equal(1.4009365344769718, w.T, 9)
+        Assert.Equal(18.61612204515215, w.L, 9)
+        Assert.Equal(4.202809603430914, w.T, 9)
         Assert.Equal(7.0, w.d)
         Assert.Equal(8.0, w.H)
     End Sub
