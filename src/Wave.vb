@@ -69,7 +69,7 @@ Public Class Wave
     End Sub
 
     Public Sub GetZ(ByVal C As Double, ByVal H As Double, ByVal d As Double, ByVal x As Integer, ByVal y As Integer, ByVal omega As Double, ByVal time As Double)
-        Dim e, a, b, sech2 As Double
+        Dim e, sech, sech2 As Double
         Dim ε, χ As Double
         ε = H / d
         χ = x * Math.Cos(omega) + y * Math.Sin(omega)
@@ -77,11 +77,10 @@ Public Class Wave
         ' = 0 and moves toward negative χ as time grows.
         e = Math.Sqrt(3 * H / (4 * d * d * d)) * (1 - 5 / 8 * ε) * (χ + C * time)
 
-        ' Above about 710, Cosh returns infinity, so b and retZ become 0 and distant points
+        ' Above about 710, Cosh returns infinity, so sech and retZ become 0 and distant points
         ' stay finite.
-        a = Math.Cosh(e)
-        b = 1 / a
-        sech2 = b * b
+        sech = 1 / Math.Cosh(e)
+        sech2 = sech * sech
         ' At the crest sech2 = 1, so retZ = H. The result is left in retZ.
         retZ = sech2 * (1 - 3 / 4 * ε * (1 - sech2)) * H
 
